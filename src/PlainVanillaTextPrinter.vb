@@ -845,7 +845,7 @@ Public Class PlainVanillaTextPrinter
 
             While (Not (cLineText Is Nothing))
                 cLineText = sr.ReadLine()
-                AddLine(cLineText)
+                If cLineText IsNot Nothing Then AddLine(cLineText)
             End While
 
             sr.Close()

@@ -241,7 +241,7 @@ Public Class PlainVanillaTextPrinter
 
             ' When the loop runs to the end without overflowing, iText equals the length, and
             ' the whole remainder becomes the last line.
-            If iText >= cText.Length - 1 Then
+            If iText >= cText.Length Then
                 nRet = iText
                 cTextLine = cText
             ElseIf nRet = 0 Then

@@ -342,9 +342,9 @@ Public Class Form1
         Button2.Select()
     End Sub
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' TextBox9 must hold a number here; the comparison with 0 converts the text.
+        ' TextBox9 must hold a number other than 0 here; anything else starts nothing.
         If TextBox9.Text = "" Then Exit Sub
-        If TextBox9.Text = 0 Then Exit Sub
+        If Not IsNumeric(TextBox9.Text) OrElse TextBox9.Text = 0 Then Exit Sub
         Dim SpeedA As Short = 1000
         Ticks = 0
         ' One tick per second; Timer1_Tick counts them up to the seconds in TextBox9.
@@ -709,6 +709,8 @@ Public Class Form1
             End If
         End If
         HeaderStr = TextBox17.Text
+        ' Each strip gets a new printer, so the lines added below are not added to the last strip's.
+        myPrinter = New PlainVanillaTextPrinter
         With myPrinter
             .NameOfPrinter = PrintDialog1.PrinterSettings.PrinterName.ToString
             .RemoveCR = True
@@ -824,7 +826,7 @@ Public Class Form1
                     Lp = 15 - Cnt
                     Tt = 3
                     While Lp > 0
-                        If Tt < 0 Then
+                        If Tt < 1 Then
                             FailedFlag = True
                             Exit While
                         End If
@@ -941,7 +943,7 @@ Public Class Form1
             If XX = 2 Then
                 If CardsReal(1, Card, SelectC) > 0 Then
                     CardsReal(1, Card, SelectC) = Lower
-                    If CardsReal(2, Card, SelectC) > 0 Then CardsReal(2, Card, SelectC) = Higher
+                    If CardsReal(2, Card, SelectC) > 0 Then CardsReal(2, Card, SelectC) = Higher Else CardsReal(3, Card, SelectC) = Higher
                 Else
                     CardsReal(2, Card, SelectC) = Lower
                     CardsReal(3, Card, SelectC) = Higher

@@ -171,10 +171,9 @@ Public Class PlainVanillaTextPrinter
 
     Private Function ConvertPixelToPrintUnit(ByRef nVal As Integer) As Integer
 
-        ' Display units are hundredths of an inch. For example, 250 becomes 2500 thousandths
-        ' and then 250 again after the division, so the result stays in the same units as
-        ' _PrintWidth.
-        Return CInt(PrinterUnitConvert.Convert(nVal, PrinterUnit.Display, PrinterUnit.ThousandthsOfAnInch) / 10)
+        ' Screen pixels become hundredths of an inch, the units of _PrintWidth. For example,
+        ' 240 pixels at 96 dpi give 250.
+        Return CInt(nVal * 100 / _Graphics.DpiX)
     End Function
 
 
@@ -276,7 +275,7 @@ Public Class PlainVanillaTextPrinter
         Dim iStr As Integer
         Dim aStr() As String
 
-        _PageSettings = _PrintDocument.PrinterSettings.DefaultPageSettings
+        _PageSettings = _PrintDocument.DefaultPageSettings
         _PageBounds = _PageSettings.Bounds
         _PageMargins = _PageSettings.Margins
         ' For example, a page 850 wide with margins of 100 and 100 and an offset of 0 leaves
@@ -301,13 +300,14 @@ Public Class PlainVanillaTextPrinter
             End If
 
         Next
+        _Graphics.Dispose()
 
     End Sub
 
     Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles _PrintDocument.PrintPage
         ' These Static locals keep their values between PrintPage calls on this instance,
         ' which is what carries the next text line and the page number from one page to the
-        ' next.
+        ' next. The last page of a document sets them back for the next Print or PreView.
         Static nPage As Integer = 1
         Static iStr As Integer = 0
 
@@ -395,8 +395,8 @@ Public Class PlainVanillaTextPrinter
                         Next
 
 
-                        ' RemoveCommer cuts each value it reads off the front of ThePrint, so
-                        ' every call continues from where the previous call stopped.
+                        ' RemoveCommer reads ThePrint afresh on every page, so each page and
+                        ' each run prints the same cards.
                         RemoveCommer() ' this fills the array.
 
                         Dim Trams As Boolean = False
@@ -637,6 +637,7 @@ Public Class PlainVanillaTextPrinter
                 End If
 
                 nPage += 1
+                If Not e.HasMorePages Then nPage = 1 : iStr = 0
 
         End Select
 
@@ -644,23 +645,24 @@ Public Class PlainVanillaTextPrinter
 
     Private Sub RemoveCommer()
         Dim I As Int16
-        ' Slots 1 to 163 are reset to "0" so that cells not supplied in ThePrint print blank.
-        For I = 1 To 163
+        Dim cData As String = ThePrint
+        ' Every slot is reset to "0" so that cells not supplied in ThePrint print blank.
+        For I = 1 To ArrayCard.Length - 1
             ArrayCard(I) = 0
         Next
 
         Dim L As Int16
         Dim Count As Int16 = 1
 
-        ' Only text followed by a comma is taken, and anything after the last comma stays in
-        ' ThePrint. For example, "5,0,12," gives 5, 0 and 12 in slots 1 to 3.
+        ' Only text followed by a comma is taken, and anything after the last comma is left.
+        ' For example, "5,0,12," gives 5, 0 and 12 in slots 1 to 3.
         For I = 0 To 500
-            L = ThePrint.IndexOf(",")
+            L = cData.IndexOf(",")
             If L = -1 Then
                 Exit For
             End If
-            ArrayCard(Count) = ThePrint.Substring(0, L)
-            ThePrint = ThePrint.Substring(L + 1)
+            ArrayCard(Count) = cData.Substring(0, L)
+            cData = cData.Substring(L + 1)
             Count += 1
         Next
     End Sub

@@ -82,6 +82,26 @@ Public MustInherit Class FormTest
         Return Enumerable.Range(1, 90).Where(Function(n) Cell(Main, n) = n.ToString()).ToList()
     End Function
 
+    ''' <summary>
+    ''' Runs Print and returns the text of the PDFs that cups-pdf writes for it, oldest first.
+    ''' cups-pdf writes to the printing user's home from the passwd file, not to the test's HOME.
+    ''' </summary>
+    Protected Shared Function Printed(ByVal Count As Integer, ByVal Print As Action) As List(Of String)
+        Dim Home = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(f) f(0) = Environment.UserName)(5)
+        Dim Folder = IO.Path.Combine(Home, "PDF")
+        Dim Pdfs = Function() If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf"), New String() {})
+        Dim Before = Pdfs()
+        Print()
+        Dim Paths() As String = {}
+        Pump(60000, Function()
+                        Paths = Pdfs().Except(Before).ToArray()
+                        Return Paths.Length >= Count AndAlso Paths.All(Function(p) New IO.FileInfo(p).Length > 0)
+                    End Function)
+        Threading.Thread.Sleep(1000)
+        Return Paths.OrderBy(Function(p) IO.File.GetLastWriteTime(p)).Select(
+            Function(p) Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-raw """ & p & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()).ToList()
+    End Function
+
     Protected Shared Function TrialKey() As RegistryKey
         Return Registry.LocalMachine.OpenSubKey("Software\Windows 95")
     End Function

@@ -138,36 +138,25 @@ Public Class GameTests
         Assert.Equal("g", Main.TextBox11.Text)
     End Sub
 
-    ''' <summary>
-    ''' cups-pdf writes to the printing user's home from the passwd file, not to the test's HOME.
-    ''' </summary>
-    Private Shared Function PrintedPdfs() As String()
-        Dim Home = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(f) f(0) = Environment.UserName)(5)
-        Dim Folder = IO.Path.Combine(Home, "PDF")
-        Return If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf"), New String() {})
-    End Function
-
     <Fact>
-    Public Sub PrintCardsPrintsTheStripWithBannerAndDemoLines()
+    Public Sub PrintCardsPrintsAFreshStripForEachCopyWithBannerAndDemoLines()
         Dim Main = Open()
         Main.TextBox17.Text = "Friday Club Night"
-        Dim Before = PrintedPdfs()
-        Dim Titles = Answer("Yes", "2|OK", "OK")
-        Main.Print_Button.PerformClick()
+        Main.PrintDocument1.PrinterSettings.Copies = 2
+        Dim Titles As List(Of String) = Nothing
+        Dim Texts = Printed(2, Sub()
+                                   Titles = Answer("Yes", "2|OK", "OK")
+                                   Main.Print_Button.PerformClick()
+                               End Sub)
         Assert.Equal({"Print BINGO", "CARDS/SHEET", "Print"}, Titles)
-        Dim Path As String = Nothing
-        Pump(60000, Function()
-                        Path = PrintedPdfs().Except(Before).FirstOrDefault()
-                        Return Path IsNot Nothing AndAlso New IO.FileInfo(Path).Length > 0
-                    End Function)
-        Assert.NotNull(Path)
-        Threading.Thread.Sleep(1000)
-        Dim Text = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-raw """ & Path & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
-        Assert.Contains("Friday Club Night", Text)
-        Assert.Contains("Card 1", Text)
-        Assert.Contains("Card 2", Text)
-        Assert.DoesNotContain("Card 3", Text)
-        Assert.Contains("DEMO VERSION", Text)
+        Assert.Equal(2, Texts.Count)
+        For Each Page In Texts
+            Assert.Contains("Friday Club Night", Page)
+            Assert.Contains("Card 1", Page)
+            Assert.Contains("Card 2", Page)
+            Assert.DoesNotContain("Card 3", Page)
+            Assert.Equal(1, Page.Split({"DEMO VERSION"}, StringSplitOptions.None).Length - 1)
+        Next
     End Sub
 
     <Theory>

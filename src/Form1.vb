@@ -50,9 +50,9 @@ Public Class Form1
 #Region "MAIN GAME"
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Calls from code pass a number as sender, so only a real button click asks for
-        ' confirmation. MsgBox style 4 is Yes/No and 7 is the No answer.
+        ' confirmation.
         If sender.GetType().Name = "Button" Then
-            If MsgBox("RESET BINGO NUMBERS?", 4, "RESET NUMBERS?") = 7 Then Exit Sub
+            If MsgBox("RESET BINGO NUMBERS?", MsgBoxStyle.YesNo, "RESET NUMBERS?") = MsgBoxResult.No Then Exit Sub
         End If
         ' Stops the auto-draw timer first so no tick can call a ball while the arrays are rebuilt.
         Button5_Click(1, e)
@@ -542,9 +542,9 @@ Public Class Form1
         ' Name and repeated address need at least three characters, and the repeated address must
         ' match TextBox12 ignoring case and surrounding spaces.
         If TextBox14.Text.Trim.Length < 3 Or TextBox13.Text.Trim.Length < 3 Then _
-            MsgBox("Name or E-mail error, please re-enter", 48, "E-Mail?") : Exit Sub
+            MsgBox("Name or E-mail error, please re-enter", MsgBoxStyle.Exclamation, "E-Mail?") : Exit Sub
         If TextBox12.Text.Trim.ToLower <> TextBox13.Text.Trim.ToLower Then _
-            MsgBox("E-mail address error, please re-enter", 48, "E-Mail?") : Exit Sub
+            MsgBox("E-mail address error, please re-enter", MsgBoxStyle.Exclamation, "E-Mail?") : Exit Sub
         SendEmailReg(YourSMTP)
         Label14.Show()
     End Sub
@@ -661,7 +661,7 @@ Public Class Form1
     End Sub
     Private Sub Button10_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         ' Values outside 1 to 10 reset the box to 3 and are not stored.
-        If Val(TextBox9.Text) < 1 Or Val(TextBox9.Text) > 10 Then MsgBox("Speed can only be set between 1-10 sec!", 48) : TextBox9.Text = 3 : Exit Sub
+        If Val(TextBox9.Text) < 1 Or Val(TextBox9.Text) > 10 Then MsgBox("Speed can only be set between 1-10 sec!", MsgBoxStyle.Exclamation) : TextBox9.Text = 3 : Exit Sub
         SpeedCH()
         Button2.Select()
     End Sub
@@ -1190,8 +1190,8 @@ TryAgain:
 #End Region
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        ' Style 1 is OK/Cancel and 1 is the OK answer; End stops the process at once.
-        If MsgBox("EXIT PROGRAM?", 1, "EXIT PROGRAM?") = 1 Then End
+        ' End stops the process at once.
+        If MsgBox("EXIT PROGRAM?", MsgBoxStyle.OkCancel, "EXIT PROGRAM?") = MsgBoxResult.Ok Then End
     End Sub
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         ' Blinks the status label while the program is locked.

@@ -163,8 +163,8 @@ Public Class PlainVanillaTextPrinter
         Dim I As Integer
 
         For I = 0 To _Text.Length - 1
-            ' This removes line-feed characters (code 10) only, changing _Text in place.
-            _Text(I) = _Text(I).Replace(Convert.ToChar(10), "")
+            ' This removes line-feed characters only, changing _Text in place.
+            _Text(I) = _Text(I).Replace(ControlChars.Lf, "")
         Next I
     End Function
 

@@ -63,7 +63,7 @@ Public Class Form1
         Dim Letter As String
         ' 91 entries, 0 to 90, so an OrderArray index equals the ball number.
         For Ball As Short = 1 To 91
-            Letter = " " & Val(Ball - 1) & " "
+            Letter = " " & (Ball - 1) & " "
             OrderArray.Add(Letter)
             NumberArray.Add(0)   'Added
         Next
@@ -102,11 +102,10 @@ Public Class Form1
     Private Sub FindCompleteNumbers(ByVal NumberArray)
         NumberArray.Clear()
         Dim SearchN As Short
-        Dim Index, b As Short
+        Dim Index As Short
         For Index = 1 To 91
             NumberArray.Add(0)
         Next
-        b = 1
         SearchN = GetRandomNumber(1, 6)
         ' Writes each value into a random empty slot, giving a random permutation of 1 to 90 in
         ' slots 1 to 90. The retry loop is rejection sampling: the last value needs on average 90
@@ -158,7 +157,6 @@ Public Class Form1
             DRow(8) = OrderArray.Item(c + 81)
 
             Dtable.Rows.Add(DRow)
-            DRow = Dtable.NewRow()
         Next
         DataGrid1.DataSource = Dtable
     End Sub
@@ -345,10 +343,9 @@ Public Class Form1
         ' TextBox9 must hold a number other than 0 here; anything else starts nothing.
         If TextBox9.Text = "" Then Exit Sub
         If Not IsNumeric(TextBox9.Text) OrElse TextBox9.Text = 0 Then Exit Sub
-        Dim SpeedA As Short = 1000
         Ticks = 0
         ' One tick per second; Timer1_Tick counts them up to the seconds in TextBox9.
-        Timer1.Interval = SpeedA
+        Timer1.Interval = 1000
         Timer1.Start()
         TextBox10.Text = TextBox9.Text
         ' Speed, undo and reset stay disabled while auto-draw runs; Button5_Click enables them
@@ -556,15 +553,14 @@ Public Class Form1
         Dim Subject As String
         Dim Message As String
         Try
-            EmailIP = New GSMAILLib.SmtpClass
             Dim ServerA As String = Trim(SMTPa)
             ServerA = Mid(ServerA, InStr(1, ServerA, "@") + 1)
-            Retval = (EmailIP.Open(ServerA))
+            EmailIP.Open(ServerA)
             From = "bingo_serial@evnenixuk.example"
             Too = Trim(TextBox12.Text)
             Subject = "Bingo ACTIVATION from " & TextBox14.Text
             Message = "E-MAIL= " & Too & vbLf & "NAME= " & TextBox14.Text & vbLf & "REG NUMBER= " & TextBox15.Text & vbLf & "SERIAL NUMBER= " & Label11.Text
-            Retval = (EmailIP.Send(From, Too, Subject, Message))
+            Retval = EmailIP.Send(From, Too, Subject, Message)
             ' A return of "FAIL" from Send is treated as not delivered.
             If Retval = "FAIL" Then
                 MsgBox("An error occured we did not receive your details, please send SERIAL NUMBER, REGISTRATION NUMBER AND NAME via E-mail to bingo@evnenixuk.example", _
@@ -572,7 +568,7 @@ Public Class Form1
             Else
                 MsgBox("Your details have been sent, you will receive an E-mail with activation code", vbInformation, "E-mail SENT OK")
             End If
-            Retval = (EmailIP.Close()) ' must always close the g-smail object
+            EmailIP.Close() ' must always close the g-smail object
         Catch
             EmailIP.Close()
             MsgBox("An error occured we did not receive your details, please send SERIAL NUMBER, REGISTRATION NUMBER AND NAME via E-mail to bingo@evnenixuk.example", _
@@ -712,7 +708,7 @@ Public Class Form1
         ' Each strip gets a new printer, so the lines added below are not added to the last strip's.
         myPrinter = New PlainVanillaTextPrinter
         With myPrinter
-            .NameOfPrinter = PrintDialog1.PrinterSettings.PrinterName.ToString
+            .NameOfPrinter = PrintDialog1.PrinterSettings.PrinterName
             .RemoveCR = True
             .UseBanner = True
             .UseBorder = True
@@ -745,7 +741,7 @@ Public Class Form1
             For Ww = 1 To CardsPerSheet
                 For Zz = 1 To 3
                     For Qq = 1 To 9
-                        PrStr = PrStr & CStr(CardsReal(Zz, Ww, Qq)) & ","
+                        PrStr = PrStr & CardsReal(Zz, Ww, Qq) & ","
                     Next Qq
                 Next Zz
             Next Ww

@@ -23,13 +23,13 @@ Public Class Form1
     Dim RegText As String = "Registered Version 1.88"
     Dim DemoText As String = "Demo Version Please Register"
     Dim MustRegNow As String = "YOU MUST REGISTER NOW"
-    Dim ColClick, LimitPrint As Boolean
+    Dim FlashBlack, LimitPrint As Boolean
     ''' <summary>
     ''' CardsReal(row, ticket, column): rows 1-3, tickets 1-6, columns 1-9, with 0 for a blank cell
     ''' and index 0 unused in each dimension.
     ''' </summary>
     Dim CardsReal(3, 6, 9) As Short
-    Dim UniversalArray As New ArrayList
+    Dim SurplusArray As New ArrayList
     Dim FailedFlag As Boolean = True
     Dim TestArray(90) As Short
     Dim PrStr As String
@@ -441,11 +441,11 @@ Public Class Form1
     ''' Reads one value from the first Internet Account Manager account; any failure returns an
     ''' empty string.
     ''' </summary>
-    Private Function ReadSMTP(ByVal Server As String)
+    Private Function ReadSMTP(ByVal ValueName As String)
         Dim KeyRead As Microsoft.Win32.RegistryKey
         Try
             KeyRead = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Account Manager\Accounts\00000001", True)
-            Dim SMTP As String = KeyRead.GetValue(Server)
+            Dim SMTP As String = KeyRead.GetValue(ValueName)
             KeyRead.Close()
             ReadSMTP = SMTP
         Catch
@@ -528,9 +528,9 @@ Public Class Form1
             Label11.Text = Label11.Text & "E188"
             Dim YourAddress As String = ReadSMTP("SMTP Email Address")
             TextBox12.Text = YourAddress
-            Dim ToAddress As String = ReadSMTP("SMTP Server")
-            YourSMTP = ToAddress
-            Label9.Text = "SMTP= " & ToAddress
+            Dim SmtpServer As String = ReadSMTP("SMTP Server")
+            YourSMTP = SmtpServer
+            Label9.Text = "SMTP= " & SmtpServer
         Catch exp As Exception
             Label9.Text = "SMTP not found"
         End Try
@@ -545,22 +545,22 @@ Public Class Form1
         SendEmailReg(YourSMTP)
         Label14.Show()
     End Sub
-    Public Sub SendEmailReg(ByVal SMTPa)
-        Dim EmailIP As GSMAILLib.Smtp = New GSMAILLib.SmtpClass
+    Public Sub SendEmailReg(ByVal SmtpServer)
+        Dim Mailer As GSMAILLib.Smtp = New GSMAILLib.SmtpClass
         Dim Retval
         Dim From As String
-        Dim Too As String
+        Dim ToAddress As String
         Dim Subject As String
         Dim Message As String
         Try
-            Dim ServerA As String = Trim(SMTPa)
-            ServerA = Mid(ServerA, InStr(1, ServerA, "@") + 1)
-            EmailIP.Open(ServerA)
+            Dim Server As String = Trim(SmtpServer)
+            Server = Mid(Server, InStr(1, Server, "@") + 1)
+            Mailer.Open(Server)
             From = "bingo_serial@evnenixuk.example"
-            Too = Trim(TextBox12.Text)
+            ToAddress = Trim(TextBox12.Text)
             Subject = "Bingo ACTIVATION from " & TextBox14.Text
-            Message = "E-MAIL= " & Too & vbLf & "NAME= " & TextBox14.Text & vbLf & "REG NUMBER= " & TextBox15.Text & vbLf & "SERIAL NUMBER= " & Label11.Text
-            Retval = EmailIP.Send(From, Too, Subject, Message)
+            Message = "E-MAIL= " & ToAddress & vbLf & "NAME= " & TextBox14.Text & vbLf & "REG NUMBER= " & TextBox15.Text & vbLf & "SERIAL NUMBER= " & Label11.Text
+            Retval = Mailer.Send(From, ToAddress, Subject, Message)
             ' A return of "FAIL" from Send is treated as not delivered.
             If Retval = "FAIL" Then
                 MsgBox("An error occured we did not receive your details, please send SERIAL NUMBER, REGISTRATION NUMBER AND NAME via E-mail to bingo@evnenixuk.example", _
@@ -568,9 +568,9 @@ Public Class Form1
             Else
                 MsgBox("Your details have been sent, you will receive an E-mail with activation code", vbInformation, "E-mail SENT OK")
             End If
-            EmailIP.Close() ' must always close the g-smail object
+            Mailer.Close() ' must always close the g-smail object
         Catch
-            EmailIP.Close()
+            Mailer.Close()
             MsgBox("An error occured we did not receive your details, please send SERIAL NUMBER, REGISTRATION NUMBER AND NAME via E-mail to bingo@evnenixuk.example", _
                                               MsgBoxStyle.Critical, "E-mail NOT received")
         End Try
@@ -788,10 +788,10 @@ Public Class Form1
             Range2 = 90
             FillCard(Range1, Range2)
             ' END OF FILLCARDS
-            UniversalArray.Clear()
+            SurplusArray.Clear()
             'COUNT HOW MANY IN WHOLE CARD EACH ROW
             For Hh = 1 To 6   ' ROW
-                ' Any ticket holding more than 15 numbers gives up the surplus to UniversalArray,
+                ' Any ticket holding more than 15 numbers gives up the surplus to SurplusArray,
                 ' in row then column order.
                 Cnt = 0
                 For Zz = 1 To 3
@@ -799,7 +799,7 @@ Public Class Form1
                         If CardsReal(Zz, Hh, Ww) > 0 Then
                             Cnt += 1
                             If Cnt > 15 Then
-                                UniversalArray.Add(CardsReal(Zz, Hh, Ww))
+                                SurplusArray.Add(CardsReal(Zz, Hh, Ww))
                                 CardsReal(Zz, Hh, Ww) = 0
                             End If
                         End If
@@ -828,7 +828,7 @@ Public Class Form1
                         End If
                         Lp -= 1 'LOOP COUNT
                         '  BELOW IS TO RE-ADD REMOVED NUMBERS
-                        Qq = UniversalArray(0)  'get number for alocation
+                        Qq = SurplusArray(0)  'get number for alocation
                         ' Column for a number is Int(n/10)+1, with 90 pulled back to column 9.
                         ' Example: 47 goes to column 5 and 9 to column 1.
                         QqInt = Int(Qq / 10) + 1
@@ -836,10 +836,10 @@ Public Class Form1
                         If QqInt = 10 Then QqInt = 9
                         If CardsReal(Tt, Hh, QqInt) = 0 Then 'if empty add
                             CardsReal(Tt, Hh, QqInt) = Qq
-                            UniversalArray.RemoveAt(0)
+                            SurplusArray.RemoveAt(0)
                         Else
-                            UniversalArray.Add(Qq)
-                            UniversalArray.RemoveAt(0)
+                            SurplusArray.Add(Qq)
+                            SurplusArray.RemoveAt(0)
                             Lp += 1
                             Tt -= 1
                         End If
@@ -906,37 +906,37 @@ Public Class Form1
     ''' blank cells are never filled here.
     ''' </summary>
     Private Sub SortCard2(ByVal SelectC As Short)
-        Dim XX As Short
-        Dim UseVar As Short
-        Dim Higher, XXX, Lower As Short
+        Dim Found As Short
+        Dim Value As Short
+        Dim Higher, Middle, Lower As Short
         Dim Cards(3) As Short
         For Card As Short = 1 To 6
-            XX = 0
+            Found = 0
             For Row As Short = 1 To 3
-                UseVar = CardsReal(Row, Card, SelectC)
-                Cards(Row) = UseVar
-                If XX = 2 And UseVar > 0 Then
-                    If UseVar > Higher Then XXX = Higher : Higher = UseVar
-                    If UseVar < Lower Then XXX = Lower : Lower = UseVar
-                    XX = 3
+                Value = CardsReal(Row, Card, SelectC)
+                Cards(Row) = Value
+                If Found = 2 And Value > 0 Then
+                    If Value > Higher Then Middle = Higher : Higher = Value
+                    If Value < Lower Then Middle = Lower : Lower = Value
+                    Found = 3
                 End If
-                If XX = 1 And UseVar > 0 Then
-                    If UseVar > Higher Then Higher = UseVar
-                    If UseVar < Lower Then Lower = UseVar
-                    XX = 2
+                If Found = 1 And Value > 0 Then
+                    If Value > Higher Then Higher = Value
+                    If Value < Lower Then Lower = Value
+                    Found = 2
                 End If
-                If XX = 0 And UseVar > 0 Then
-                    Higher = UseVar
-                    Lower = UseVar
-                    XX = 1
+                If Found = 0 And Value > 0 Then
+                    Higher = Value
+                    Lower = Value
+                    Found = 1
                 End If
             Next Row
-            If XX = 3 Then
+            If Found = 3 Then
                 CardsReal(1, Card, SelectC) = Lower
-                CardsReal(2, Card, SelectC) = XXX
+                CardsReal(2, Card, SelectC) = Middle
                 CardsReal(3, Card, SelectC) = Higher
             End If
-            If XX = 2 Then
+            If Found = 2 Then
                 If CardsReal(1, Card, SelectC) > 0 Then
                     CardsReal(1, Card, SelectC) = Lower
                     If CardsReal(2, Card, SelectC) > 0 Then CardsReal(2, Card, SelectC) = Higher Else CardsReal(3, Card, SelectC) = Higher
@@ -945,7 +945,7 @@ Public Class Form1
                     CardsReal(3, Card, SelectC) = Higher
                 End If
             End If
-            If XX = 1 Then
+            If Found = 1 Then
                 If CardsReal(1, Card, SelectC) > 0 Then CardsReal(1, Card, SelectC) = Higher
                 If CardsReal(2, Card, SelectC) > 0 Then CardsReal(2, Card, SelectC) = Higher
                 If CardsReal(3, Card, SelectC) > 0 Then CardsReal(3, Card, SelectC) = Higher
@@ -956,16 +956,16 @@ Public Class Form1
     ''' Moves single numbers between rows of ticket Groups until each row holds five. The random
     ''' jump picks which move is tried first.
     ''' </summary>
-    Private Sub Five(ByVal Groups As Short)
+    Private Sub Five(ByVal Ticket As Short)
         Dim One, Two, Three As Short
         Dim Looping As Integer
         Dim Slot As Short
         While One <> 5 Or Three <> 5 Or Three <> 5
             One = 0 : Two = 0 : Three = 0
             For Col As Short = 1 To 9
-                If CardsReal(1, Groups, Col) > 0 Then One += 1
-                If CardsReal(2, Groups, Col) > 0 Then Two += 1
-                If CardsReal(3, Groups, Col) > 0 Then Three += 1
+                If CardsReal(1, Ticket, Col) > 0 Then One += 1
+                If CardsReal(2, Ticket, Col) > 0 Then Two += 1
+                If CardsReal(3, Ticket, Col) > 0 Then Three += 1
             Next
             Select Case GetRandomNumber(0, 6)
                 Case 0
@@ -986,9 +986,9 @@ R2:
             If One > 5 And Two < 5 Then
                 ' Only odd columns (1, 3, 5, 7, 9) are tried for a move.
                 For Slot = 1 To 9 Step 2
-                    If CardsReal(1, Groups, Slot) > 0 And CardsReal(2, Groups, Slot) = 0 Then
-                        CardsReal(2, Groups, Slot) = CardsReal(1, Groups, Slot)
-                        CardsReal(1, Groups, Slot) = 0
+                    If CardsReal(1, Ticket, Slot) > 0 And CardsReal(2, Ticket, Slot) = 0 Then
+                        CardsReal(2, Ticket, Slot) = CardsReal(1, Ticket, Slot)
+                        CardsReal(1, Ticket, Slot) = 0
                         GoTo R8
                     End If
                 Next Slot
@@ -996,9 +996,9 @@ R2:
 R3:
             If One > 5 And Three < 5 Then
                 For Slot = 1 To 9 Step 2
-                    If CardsReal(1, Groups, Slot) > 0 And CardsReal(3, Groups, Slot) = 0 Then
-                        CardsReal(3, Groups, Slot) = CardsReal(1, Groups, Slot)
-                        CardsReal(1, Groups, Slot) = 0
+                    If CardsReal(1, Ticket, Slot) > 0 And CardsReal(3, Ticket, Slot) = 0 Then
+                        CardsReal(3, Ticket, Slot) = CardsReal(1, Ticket, Slot)
+                        CardsReal(1, Ticket, Slot) = 0
                         GoTo R8
                     End If
                 Next Slot
@@ -1006,9 +1006,9 @@ R3:
 R4:
             If Two > 5 And One < 5 Then
                 For Slot = 1 To 9 Step 2
-                    If CardsReal(2, Groups, Slot) > 0 And CardsReal(1, Groups, Slot) = 0 Then
-                        CardsReal(1, Groups, Slot) = CardsReal(2, Groups, Slot)
-                        CardsReal(2, Groups, Slot) = 0
+                    If CardsReal(2, Ticket, Slot) > 0 And CardsReal(1, Ticket, Slot) = 0 Then
+                        CardsReal(1, Ticket, Slot) = CardsReal(2, Ticket, Slot)
+                        CardsReal(2, Ticket, Slot) = 0
                         GoTo R8
                     End If
                 Next Slot
@@ -1016,9 +1016,9 @@ R4:
 R5:
             If Two > 5 And Three < 5 Then
                 For Slot = 1 To 9 Step 2
-                    If CardsReal(2, Groups, Slot) > 0 And CardsReal(3, Groups, Slot) = 0 Then
-                        CardsReal(3, Groups, Slot) = CardsReal(2, Groups, Slot)
-                        CardsReal(2, Groups, Slot) = 0
+                    If CardsReal(2, Ticket, Slot) > 0 And CardsReal(3, Ticket, Slot) = 0 Then
+                        CardsReal(3, Ticket, Slot) = CardsReal(2, Ticket, Slot)
+                        CardsReal(2, Ticket, Slot) = 0
                         GoTo R8
                     End If
                 Next Slot
@@ -1026,9 +1026,9 @@ R5:
 R6:
             If Three > 5 And Two < 5 Then
                 For Slot = 1 To 9 Step 2
-                    If CardsReal(3, Groups, Slot) > 0 And CardsReal(2, Groups, Slot) = 0 Then
-                        CardsReal(2, Groups, Slot) = CardsReal(3, Groups, Slot)
-                        CardsReal(3, Groups, Slot) = 0
+                    If CardsReal(3, Ticket, Slot) > 0 And CardsReal(2, Ticket, Slot) = 0 Then
+                        CardsReal(2, Ticket, Slot) = CardsReal(3, Ticket, Slot)
+                        CardsReal(3, Ticket, Slot) = 0
                         GoTo R8
                     End If
                 Next Slot
@@ -1037,9 +1037,9 @@ R7:
 
             If Three > 5 And One < 5 Then
                 For Slot = 1 To 9 Step 2
-                    If CardsReal(3, Groups, Slot) > 0 And CardsReal(1, Groups, Slot) = 0 Then
-                        CardsReal(1, Groups, Slot) = CardsReal(3, Groups, Slot)
-                        CardsReal(3, Groups, Slot) = 0
+                    If CardsReal(3, Ticket, Slot) > 0 And CardsReal(1, Ticket, Slot) = 0 Then
+                        CardsReal(1, Ticket, Slot) = CardsReal(3, Ticket, Slot)
+                        CardsReal(3, Ticket, Slot) = 0
                         Exit For
                     End If
                 Next Slot
@@ -1060,22 +1060,22 @@ R8:
     ''' </summary>
     Private Sub FillCard(ByVal StartN As Short, ByVal EndN As Short)
         Dim First, Second, Third, Line, Index, Tmp, Column As Short
-        Dim OK As New ArrayList
+        Dim Numbers As New ArrayList
         Dim Temp(19) As Short
 
         ' Column index from the range start: 1 gives 1, 10 gives 2, 80 gives 9.
         Column = Int(StartN / 10 + 1)
-        OK = FillArray(StartN, EndN)
+        Numbers = FillArray(StartN, EndN)
         For Index = 0 To EndN - StartN
             ' The first seven numbers take Temp slots 0 to 6 and the rest land in random free
             ' slots 7 to 17, so the first row dealt has a number on every ticket.
             If Index >= 7 Then GoTo TryAgain
-            Temp(Index) = OK(Index)
+            Temp(Index) = Numbers(Index)
             Continue For
 TryAgain:
             Tmp = GetRandomNumber(7, 17)
             If Temp(Tmp) <> 0 Then GoTo TryAgain
-            Temp(Tmp) = OK(Index)
+            Temp(Tmp) = Numbers(Index)
         Next
         ' Picks one of the six row orders at random.
         Line = GetRandomNumber(1, 6)
@@ -1127,33 +1127,33 @@ TryAgain:
     ''' </summary>
     Private Sub SortCard(ByVal SelectC As Short)
         Dim Index As Short
-        Dim BitArray As New ArrayList
+        Dim Column As New ArrayList
         For Cnt As Short = 1 To 6
-            BitArray.Clear()
+            Column.Clear()
             For Index = 1 To 3
                 If CardsReal(Index, Cnt, SelectC) = 0 Then CardsReal(Index, Cnt, SelectC) = 99
-                BitArray.Add(CardsReal(Index, Cnt, SelectC))
+                Column.Add(CardsReal(Index, Cnt, SelectC))
             Next
-            BitArray.Sort()
+            Column.Sort()
             For Index = 1 To 3
-                If BitArray(Index - 1) = 99 Then BitArray(Index - 1) = 0
-                CardsReal(Index, Cnt, SelectC) = BitArray(Index - 1)
+                If Column(Index - 1) = 99 Then Column(Index - 1) = 0
+                CardsReal(Index, Cnt, SelectC) = Column(Index - 1)
             Next
         Next
     End Sub
     Private Sub SwapSort(ByVal SelectC As Short)
         Dim Index As Short
-        Dim BitArray As New ArrayList
+        Dim Column As New ArrayList
         For Cnt As Short = 1 To 6
-            BitArray.Clear()
+            Column.Clear()
             For Index = 1 To 3
                 If CardsReal(Index, Cnt, SelectC) = 0 Then CardsReal(Index, Cnt, SelectC) = 99
-                BitArray.Add(CardsReal(Index, Cnt, SelectC))
+                Column.Add(CardsReal(Index, Cnt, SelectC))
             Next
-            BitArray.Sort()
+            Column.Sort()
             For Index = 1 To 3
-                If BitArray(Index - 1) = 99 Then BitArray(Index - 1) = 0
-                CardsReal(Index, Cnt, SelectC) = BitArray(Index - 1)
+                If Column(Index - 1) = 99 Then Column(Index - 1) = 0
+                CardsReal(Index, Cnt, SelectC) = Column(Index - 1)
             Next
         Next
     End Sub
@@ -1163,13 +1163,13 @@ TryAgain:
     ''' </summary>
     Private Function FillArray(ByVal Small As Short, ByVal Large As Short)
         Dim NumberA As New ArrayList
-        Dim BitArray(90) As Short
-        Dim Seed As Short
+        Dim Seen(90) As Short
+        Dim Number As Short
         While 1
-            Seed = GetRandomNumber(Small, Large)
-            If BitArray(Seed) = 0 Then
-                BitArray(Seed) = Seed
-                NumberA.Add(Seed)
+            Number = GetRandomNumber(Small, Large)
+            If Seen(Number) = 0 Then
+                Seen(Number) = Number
+                NumberA.Add(Number)
                 If NumberA.Count > Large - Small Then Return NumberA
             End If
         End While
@@ -1203,12 +1203,12 @@ TryAgain:
     ''' </summary>
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
         If CheckBox1.Checked Then
-            If ColClick = False Then
-                ColClick = True
+            If FlashBlack = False Then
+                FlashBlack = True
                 TextBox1.ForeColor = Color.Black
             Else
                 TextBox1.ForeColor = Color.Yellow
-                ColClick = False
+                FlashBlack = False
             End If
         Else
             TextBox1.ForeColor = Color.Black

@@ -346,14 +346,14 @@ Public Class PlainVanillaTextPrinter
                     If _UseBorder Then
 
                         'this part draws the rectangle. 
-                        Dim iLeftPort As Integer = 230
-                        Dim iRightPort As Integer = 70
-                        Dim JmpH As Integer = 40
+                        Dim iGridLeft As Integer = 230
+                        Dim iGridTop As Integer = 70
+                        Dim iCellSize As Integer = 40
 
-                        Dim Tip As Integer = 193
-                        Dim fot As Integer = 75
+                        Dim iTextLeft As Integer = 193
+                        Dim iTextTop As Integer = 75
 
-                        Dim Eyes As Short = 0
+                        Dim iIndent As Short = 0
 
                         Dim Counter As Integer
                         Dim rectin(40) As Rectangle
@@ -373,7 +373,7 @@ Public Class PlainVanillaTextPrinter
                                     ' vertically. For example, card 2 (KK=1), row 2, column 3
                                     ' has its top left at 230 + 120 = 350, 70 + 80 + 180 =
                                     ' 330.
-                                    rectin(Counter) = New Rectangle(iLeftPort + (i * JmpH), iRightPort + (j * JmpH) + (KK * 180), JmpH, JmpH)
+                                    rectin(Counter) = New Rectangle(iGridLeft + (i * iCellSize), iGridTop + (j * iCellSize) + (KK * 180), iCellSize, iCellSize)
 
                                 Next
                             Next
@@ -383,7 +383,7 @@ Public Class PlainVanillaTextPrinter
                             ' side, giving 380 by 140 at x 220, y KK*180 + 60. That leaves a
                             ' 40-unit gap before the next frame. Slots 0 to 26 hold the cells
                             ' and slot 27 holds the frame.
-                            rectin(Counter) = New Rectangle(iLeftPort - 10, KK * 180 + (iRightPort - 10), (JmpH * 9) + 20, (JmpH * 3) + 20)
+                            rectin(Counter) = New Rectangle(iGridLeft - 10, KK * 180 + (iGridTop - 10), (iCellSize * 9) + 20, (iCellSize * 3) + 20)
 
                             ' Cards 3 and 4 are ruled in light grey in demo mode, and all
                             ' other cards in black.
@@ -399,7 +399,7 @@ Public Class PlainVanillaTextPrinter
                         ' each run prints the same cards.
                         RemoveCommer() ' this fills the array.
 
-                        Dim Trams As Boolean = False
+                        Dim fStop As Boolean = False
                         ' ArrayCard is filled from index 1, so card KK, row j, column i reads
                         ' slot 1 + KK*27 + j*9 + i; for example, card 2 (KK=1), row 0, column
                         ' 0 reads slot 28.
@@ -413,10 +413,10 @@ Public Class PlainVanillaTextPrinter
 
                                     ' A single-character value gets 8 extra units of indent so
                                     ' that it sits centred like a two-digit number.
-                                    If ArrayCard(Counter).Length = 1 Then ' If it is a number then eyes
-                                        Eyes = 8
+                                    If ArrayCard(Counter).Length = 1 Then
+                                        iIndent = 8
                                     Else
-                                        Eyes = 0
+                                        iIndent = 0
                                     End If
 
                                     ' A zero value means an empty cell and prints as a space.
@@ -555,27 +555,27 @@ Public Class PlainVanillaTextPrinter
                                             ' This is drawn only when i is 0, so the label
                                             ' appears at the start of each of the card's three
                                             ' rows.
-                                            e.Graphics.DrawString("Card " & KK + 1, _DataFont, Brushes.LightGray, Tip - 100, fot + (JmpH * j) + (KK * 180))
+                                            e.Graphics.DrawString("Card " & KK + 1, _DataFont, Brushes.LightGray, iTextLeft - 100, iTextTop + (iCellSize * j) + (KK * 180))
                                         End If
                                     Else
                                         If i = 0 Then
-                                            e.Graphics.DrawString("Card " & KK + 1, _DataFont, Brushes.Black, Tip - 100, fot + (JmpH * j) + (KK * 180))
+                                            e.Graphics.DrawString("Card " & KK + 1, _DataFont, Brushes.Black, iTextLeft - 100, iTextTop + (iCellSize * j) + (KK * 180))
                                         End If
                                     End If
                                     ' Each number starts at 193 + 40 + 40*i, which is 3 units
                                     ' inside its cell at 230 + 40*i, or 11 units inside for a
                                     ' single character.
-                                    e.Graphics.DrawString(ChVar, _DataFont, Brushes.Black, Tip + Eyes + x + JmpH, fot + (JmpH * j) + (KK * 180))
-                                    x += JmpH
+                                    e.Graphics.DrawString(ChVar, _DataFont, Brushes.Black, iTextLeft + iIndent + x + iCellSize, iTextTop + (iCellSize * j) + (KK * 180))
+                                    x += iCellSize
                                     Counter = Counter + 1 'Incremets the value
 
                                 Next
-                                If Trams Then
+                                If fStop Then
                                     Exit For
                                 End If
 
                             Next
-                            If Trams Then
+                            If fStop Then
                                 Exit For
                             End If
 
